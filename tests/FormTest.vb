@@ -16,6 +16,10 @@ Public MustInherit Class FormTest
     ''' What to do with the next other dialogs, in turn. A dialog left open is closed.
     ''' </summary>
     Protected ReadOnly Answers As New Queue(Of Action(Of Form))
+    ''' <summary>
+    ''' Titles of the dialogs still open two seconds after their answer, which were then closed.
+    ''' </summary>
+    Protected ReadOnly LeftOpen As New List(Of String)
     Private ReadOnly DialogTimer As New Timer With {.Interval = 100}
     Private handled As Form
     Private ticksOpen As Integer
@@ -44,7 +48,10 @@ Public MustInherit Class FormTest
         If top Is Nothing OrElse TypeOf top Is MainForm Then Return
         If top Is handled Then
             ticksOpen += 1
-            If ticksOpen = 20 Then top.Close()
+            If ticksOpen = 20 Then
+                LeftOpen.Add(top.Text)
+                top.Close()
+            End If
             Return
         End If
         handled = top
