@@ -1,8 +1,8 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Starts MainForm as the program does, as its My.Forms default instance, in a working folder of
-''' the test's own, and answers from a timer the dialogs that it opens.
+''' Starts MainForm as the program's start picks it, in a working folder of the test's own, and
+''' answers from a timer the dialogs that it opens.
 ''' </summary>
 Public MustInherit Class FormTest
     Implements IDisposable
@@ -39,7 +39,9 @@ Public MustInherit Class FormTest
         Next
         Environment.CurrentDirectory = Folder
         Global.Windows10Debloat.My.MyProject.Forms.MainForm = Nothing
-        Start = Global.Windows10Debloat.My.MyProject.Forms.MainForm
+        Dim startup As New Global.Windows10Debloat.My.MyApplication()
+        startup.GetType().GetMethod("OnCreateMainForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(startup, Nothing)
+        Start = startup.GetType().GetProperty("MainForm", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(startup)
         Start.Show()
     End Function
 
