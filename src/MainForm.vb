@@ -1420,8 +1420,9 @@ Public Class MainForm
             ' SysNative reaches the 64-bit PowerShell when this process runs as 32-bit on 64-bit
             ' Windows. The inner Start-Process with runAs asks for elevation. Shell waits only for
             ' the outer PowerShell, which returns once the elevated one has started, not when the
-            ' script finishes.
-            Shell("C:\Windows\SysNative\WindowsPowerShell\v1.0\powershell.exe -ExecutionPolicy Unrestricted Start-Process powershell -Verb runAs "".\Sophia.ps1""", vbNormalFocus, True)
+            ' script finishes. The elevated one starts in the system folder with the default policy,
+            ' so it is given the policy and the script's full path too.
+            Shell("C:\Windows\SysNative\WindowsPowerShell\v1.0\powershell.exe -ExecutionPolicy Unrestricted Start-Process powershell -Verb runAs -ArgumentList '-ExecutionPolicy Unrestricted -File \""" & FILE_NAME & "\""'", vbNormalFocus, True)
         Else
             MessageBox.Show("Text output window is empty or is not a PowerShell script!" & vbCrLf & "Click 'Output PowerShell' button to create script with your radiobutton choices.")
         End If

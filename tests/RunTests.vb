@@ -30,7 +30,9 @@ Public Class RunTests
         form.btnRun.PerformClick()
 
         Assert.Equal(form.txtOutput.Text, File.ReadAllText(Script))
-        Assert.Equal("-ExecutionPolicy Unrestricted Start-Process powershell -Verb runAs .\Sophia.ps1" & vbLf, File.ReadAllText(Log))
+        ' The elevated PowerShell gets the policy and the script's full path. Mono's Shell drops the
+        ' double quotes around that path, which Windows passes on.
+        Assert.Equal("-ExecutionPolicy Unrestricted Start-Process powershell -Verb runAs -ArgumentList '-ExecutionPolicy Unrestricted -File \" & Application.StartupPath & "\Sophia.ps1\'" & vbLf, File.ReadAllText(Log))
         File.Delete(Script)
     End Sub
 
