@@ -30,15 +30,21 @@ Public Class ReadEditForm
             reader.Close()
 
             Dim functionstart As Integer = substractreturn(completestring, (firstString))
+            If completestring.IndexOf(firstString) = -1 Then
+                MsgBox(firstString & " does not exist in " & filepath & "!")
+                Return ""
+            End If
+            Dim nextfunction As Integer = completestring.IndexOf("function", completestring.IndexOf(firstString) + 1)
+            If nextfunction = -1 Then nextfunction = completestring.Length - 1
 
             ' Requires firstString to follow a "<#"; everything before that marker is kept
             ' untouched.
             topSophia = completestring.Substring(0, completestring.LastIndexOf("<#", completestring.IndexOf(firstString)))
             ' The function text runs from the "<#" help block before the name to the last "}"
-            ' before the next "function". Length end-start+1 keeps that brace, e.g. start 100,
-            ' brace 250 gives 151 characters.
-            functionholder = completestring.Substring((completestring.LastIndexOf("<#", completestring.IndexOf(firstString))), completestring.LastIndexOf("}", completestring.IndexOf("function", completestring.IndexOf(firstString) + 1)) - (completestring.LastIndexOf("<#", completestring.IndexOf(firstString)) - 1))
-            bottomSophia = completestring.Substring(completestring.LastIndexOf("}", completestring.IndexOf("function", completestring.IndexOf(firstString) + 1)))
+            ' before the next "function", or the file's last "}" for the last function. Length
+            ' end-start+1 keeps that brace, e.g. start 100, brace 250 gives 151 characters.
+            functionholder = completestring.Substring((completestring.LastIndexOf("<#", completestring.IndexOf(firstString))), completestring.LastIndexOf("}", nextfunction) - (completestring.LastIndexOf("<#", completestring.IndexOf(firstString)) - 1))
+            bottomSophia = completestring.Substring(completestring.LastIndexOf("}", nextfunction))
             ' The brace is already the last character of functionholder, so dropping it keeps top
             ' + function + bottom equal to the file.
             bottomSophia = bottomSophia.Substring(1) 'cut out the seperator }
@@ -74,6 +80,8 @@ Public Class ReadEditForm
         Dim writeholder As String = ""
         Dim txtwrite As StreamWriter
         filepath = ".\Sophia.psm1"
+        ' Without a loaded function there is no rest of the module to write back around it.
+        If functionholder = "" Then Return
 
         txtwrite = New StreamWriter(filepath)
 

@@ -51,6 +51,31 @@ Public Class ReadEditTests
     End Sub
 
     <Fact>
+    Public Sub TheLastFunctionIsShownAndSavedAndAFunctionNotThereLeavesTheModuleAsItWas()
+        Dim lastOnly = "# Sophia" & vbCrLf & vbCrLf & DiagTrackService & vbCrLf
+        File.WriteAllText(Path.Combine(Folder, "Sophia.psm1"), lastOnly)
+        Dim form = Start()
+        Dim changed = DiagTrackService.Replace("Write-Output", "Write-Host")
+        Dim shown = ""
+        Dim editAndSave = Sub(dialog As ReadEditForm)
+                              shown = dialog.txtBox.Text
+                              dialog.btnEdit.PerformClick()
+                              dialog.txtBox.Text = changed
+                              dialog.btnSave.PerformClick()
+                          End Sub
+
+        ReadEdit(form, editAndSave)
+        Assert.Equal(DiagTrackService, shown)
+        Assert.Equal(lastOnly.Replace(DiagTrackService, changed), File.ReadAllText("Sophia.psm1"))
+
+        Dim without = lastOnly.Replace("function DiagTrackService", "function Check")
+        File.WriteAllText("Sophia.psm1", without)
+        ReadEdit(form, editAndSave)
+        Assert.Equal({"function DiagTrackService does not exist in .\Sophia.psm1!"}, Messages)
+        Assert.Equal(without, File.ReadAllText("Sophia.psm1"))
+    End Sub
+
+    <Fact>
     Public Sub WithoutAModuleTheDialogSaysSo()
         Dim form = Start()
 
