@@ -655,12 +655,10 @@ Public Class MainForm
         Dim panelwidth As Integer = 407
         Dim panelheight As Integer = 27
         Dim radiobuttonwidth As Integer = 190
-        ' Count / 2 is a Double, and Math.Round rounds halves to even. 7 entries give 3.5, rounded
-        ' to 4 panels, and the eighth option gets no text. 5 entries give 2.5, rounded to 2, so
-        ' the fifth entry gets no panel. An empty string gives 1 entry, then 0.5, rounded to 0
-        ' panels.
-        Dim half = datastring.Count / 2
-        Dim rounded As Integer = Math.Round(half)
+        ' Empty entries are not counted, and a half panel is rounded up: 7 entries give 4 panels,
+        ' and the eighth option gets no text. An empty string gives 1 empty entry, so 0 panels.
+        Dim half = datastring.FindAll(Function(entry) entry <> "").Count / 2
+        Dim rounded As Integer = Math.Ceiling(half)
         For m As Integer = 1 To rounded
             'create Panels
             Dim MyPanel As New Panel
@@ -785,8 +783,8 @@ Public Class MainForm
         Dim panelwidth As Integer = 606
         Dim panelheight As Integer = 27
         Dim radiobuttonwidth As Integer = 190
-        Dim third = datastring.Count / 3
-        Dim rounded As Integer = Math.Round(third)
+        Dim third = datastring.FindAll(Function(entry) entry <> "").Count / 3
+        Dim rounded As Integer = Math.Ceiling(third)
         For m As Integer = 1 To rounded
             Dim MyPanel As New Panel
             MyPanel.Name = "Panel" & Convert.ToString(m)
@@ -847,15 +845,15 @@ Public Class MainForm
                     Radiobuttons.Add(MyNoneRadioButton)
                 End If
             Next c
-            If datacount = 20 Then
+            If datacount = 30 Then
                 secondleftset = secondleftset + panelwidth
                 firstcount1 = 11
             End If
-            If datacount = 40 Then
+            If datacount = 60 Then
                 secondleftset = secondleftset + panelwidth
                 firstcount1 = 21
             End If
-            If datacount = 60 Then
+            If datacount = 90 Then
                 secondleftset = secondleftset + panelwidth
                 firstcount1 = 31
             End If
