@@ -1278,30 +1278,30 @@ Public Class MainForm
 
     'tests if every required file is present 
     Function CheckFiles()
-        Dim requirednumber As Integer = 0
+        Dim filesfound As Integer = 0
         Dim completed As Boolean = True
-        Dim stringfor As String = ""
+        Dim missingfiles As String = ""
         If Not CheckFileExists(DataFileName) Then
-            stringfor += DataFileName + " does not exist" + vbCrLf
+            missingfiles += DataFileName + " does not exist" + vbCrLf
         Else
-            requirednumber = requirednumber + 1
+            filesfound = filesfound + 1
         End If
 
         If Not CheckFileExists(DefaultFileName) Then
-            stringfor += DefaultFileName + " does not exist" + vbCrLf
+            missingfiles += DefaultFileName + " does not exist" + vbCrLf
         Else
-            requirednumber = requirednumber + 1
+            filesfound = filesfound + 1
         End If
 
         If Not CheckFileExists(ToolTipFileName) Then
-            stringfor += ToolTipFileName + " does not exist" + vbCrLf
+            missingfiles += ToolTipFileName + " does not exist" + vbCrLf
         Else
-            requirednumber = requirednumber + 1
+            filesfound = filesfound + 1
         End If
 
-        If requirednumber <> NumberOfFiles Then
+        If filesfound <> NumberOfFiles Then
             completed = False
-            MsgBox(stringfor)
+            MsgBox(missingfiles)
         End If
 
         Return completed
