@@ -372,24 +372,24 @@ Public Class MainForm
             stringholder = stringholder.Replace(vbTab, "")
             stringholder = stringholder.Replace(vbDoubleQuote, "")
 
-            Dim findstring As Integer = 0
+            Dim markersfound As Integer = 0
             ' Eleven section markers plus "<#end#>".
-            Dim requiredfindstring As Integer = 12
+            Dim markersrequired As Integer = 12
 
-            If stringholder.IndexOf(privacytelfindstring) <> -1 Then findstring = findstring + 1
-            If stringholder.IndexOf(uiperfindstring) <> -1 Then findstring = findstring + 1
-            If stringholder.IndexOf(onedrivefindstring) <> -1 Then findstring = findstring + 1
-            If stringholder.IndexOf(systemfindstring) <> -1 Then findstring = findstring + 1
-            If stringholder.IndexOf(startfindstring) <> -1 Then findstring = findstring + 1
-            If stringholder.IndexOf(uwpfindstring) <> -1 Then findstring = findstring + 1
-            If stringholder.IndexOf(gamingfindstring) <> -1 Then findstring = findstring + 1
-            If stringholder.IndexOf(schedfindstring) <> -1 Then findstring = findstring + 1
-            If stringholder.IndexOf(defsecfindstring) <> -1 Then findstring = findstring + 1
-            If stringholder.IndexOf(contextfindstring) <> -1 Then findstring = findstring + 1
-            If stringholder.IndexOf(otherfindstring) <> -1 Then findstring = findstring + 1
-            If stringholder.IndexOf("<#end#>") <> -1 Then findstring = findstring + 1
+            If stringholder.IndexOf(privacytelfindstring) <> -1 Then markersfound = markersfound + 1
+            If stringholder.IndexOf(uiperfindstring) <> -1 Then markersfound = markersfound + 1
+            If stringholder.IndexOf(onedrivefindstring) <> -1 Then markersfound = markersfound + 1
+            If stringholder.IndexOf(systemfindstring) <> -1 Then markersfound = markersfound + 1
+            If stringholder.IndexOf(startfindstring) <> -1 Then markersfound = markersfound + 1
+            If stringholder.IndexOf(uwpfindstring) <> -1 Then markersfound = markersfound + 1
+            If stringholder.IndexOf(gamingfindstring) <> -1 Then markersfound = markersfound + 1
+            If stringholder.IndexOf(schedfindstring) <> -1 Then markersfound = markersfound + 1
+            If stringholder.IndexOf(defsecfindstring) <> -1 Then markersfound = markersfound + 1
+            If stringholder.IndexOf(contextfindstring) <> -1 Then markersfound = markersfound + 1
+            If stringholder.IndexOf(otherfindstring) <> -1 Then markersfound = markersfound + 1
+            If stringholder.IndexOf("<#end#>") <> -1 Then markersfound = markersfound + 1
 
-            If findstring = requiredfindstring Then
+            If markersfound = markersrequired Then
 
                 Dim substractreturnprivacytel As Integer = substractreturn(stringholder, privacytelfindstring)
                 privacytelsecondstring = firststringreturn(stringholder, privacytelfindstring, uiperfindstring, substractreturnprivacytel)
