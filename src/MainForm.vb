@@ -435,49 +435,46 @@ Public Class MainForm
     End Function
 
     'function generating lists or dictionaries out of strings 
-    Function Split(ByVal firststring As String)
-        Dim empty As New List(Of String)
-        Dim words As String() = firststring.Split(New Char() {","c})
+    Function Split(ByVal section As String)
+        Dim entries As New List(Of String)
+        Dim words As String() = section.Split(New Char() {","c})
         Dim word As String
         For Each word In words
-            empty.Add(word)
+            entries.Add(word)
         Next
-        Return empty
+        Return entries
     End Function
 
     ''' <summary>
     ''' Splits on commas and drops entries of one character or less and entries starting with "#".
     ''' This lets a selection file hold comments, as long as each comment ends at a comma.
     ''' </summary>
-    Function SplitComment(ByVal firststring As String)
-        Dim comment As String = ""
-        Dim empty As New List(Of String)
-        Dim words As String() = firststring.Split(New Char() {","c})
+    Function SplitComment(ByVal section As String)
+        Dim entries As New List(Of String)
+        Dim words As String() = section.Split(New Char() {","c})
         Dim word As String
         For Each word In words
             If Len(word) > 1 Then
-                If word(0) = "#" Then
-                    comment = ""
-                Else
-                    empty.Add(word)
+                If word(0) <> "#" Then
+                    entries.Add(word)
                 End If
             End If
         Next
-        Return empty
+        Return entries
     End Function
 
     ''' <summary>
     ''' Splits the tooltip text on semicolons. Entries alternate between a button text and its
     ''' tooltip.
     ''' </summary>
-    Function SplitSC(ByVal firststring As String)
-        Dim empty As New List(Of String)
-        Dim words As String() = firststring.Split(New Char() {";"c})
+    Function SplitSC(ByVal section As String)
+        Dim entries As New List(Of String)
+        Dim words As String() = section.Split(New Char() {";"c})
         Dim word As String
         For Each word In words
-            empty.Add(word)
+            entries.Add(word)
         Next
-        Return empty
+        Return entries
     End Function
 
     ''' <summary>
