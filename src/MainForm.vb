@@ -646,9 +646,8 @@ Public Class MainForm
     'function that makes 2 radiobuttons with a button each and a None radiobutton in every Panel
     Function PanelsRadioButtons(ByVal tabpageindex As Integer, ByVal datastring As List(Of String), ByVal Radiobuttons As List(Of RadioButton))
         Dim datacount As Integer = 0
-        Dim secondleftset As Integer = 0
-        Dim firsttopset As Integer = 0
-        Dim firstcount1 As Integer = 1
+        Dim columnleft As Integer = 0
+        Dim columnfirstpanel As Integer = 1
         Dim panelwidth As Integer = 407
         Dim panelheight As Integer = 27
         Dim radiobuttonwidth As Integer = 190
@@ -660,8 +659,8 @@ Public Class MainForm
             'create Panels
             Dim MyPanel As New Panel
             MyPanel.Name = "Panel" & Convert.ToString(m)
-            MyPanel.Left = secondleftset
-            MyPanel.Top = firsttopset + (panelheight * (m - firstcount1))
+            MyPanel.Left = columnleft
+            MyPanel.Top = panelheight * (m - columnfirstpanel)
             MyPanel.Height = panelheight
             MyPanel.Width = panelwidth
             'add the panel object to the parent form 
@@ -731,19 +730,19 @@ Public Class MainForm
                 End If
             Next c
             ' Every 30 slots (15 panels) starts a new column one panel width to the right.
-            ' firstcount1 is set so the next panel's top goes back to 0; for panel 16 that is 27 *
-            ' (16 - 16). There is no further step after a fourth column.
+            ' columnfirstpanel is set so the next panel's top goes back to 0; for panel 16 that is
+            ' 27 * (16 - 16). There is no further step after a fourth column.
             If datacount = 30 Then
-                secondleftset = secondleftset + panelwidth
-                firstcount1 = 16
+                columnleft = columnleft + panelwidth
+                columnfirstpanel = 16
             End If
             If datacount = 60 Then
-                secondleftset = secondleftset + panelwidth
-                firstcount1 = 31
+                columnleft = columnleft + panelwidth
+                columnfirstpanel = 31
             End If
             If datacount = 90 Then
-                secondleftset = secondleftset + panelwidth
-                firstcount1 = 46
+                columnleft = columnleft + panelwidth
+                columnfirstpanel = 46
             End If
         Next m
     End Function
@@ -774,9 +773,8 @@ Public Class MainForm
     'function that makes 3 radiobuttons with a button each and a None radiobutton in every Panel
     Function Panels3RadioButtons(ByVal tabpageindex As Integer, ByVal datastring As List(Of String), ByVal Radiobuttons As List(Of RadioButton))
         Dim datacount As Integer = 0
-        Dim secondleftset As Integer = 0
-        Dim firsttopset As Integer = 0
-        Dim firstcount1 As Integer = 1
+        Dim columnleft As Integer = 0
+        Dim columnfirstpanel As Integer = 1
         Dim panelwidth As Integer = 606
         Dim panelheight As Integer = 27
         Dim radiobuttonwidth As Integer = 190
@@ -785,8 +783,8 @@ Public Class MainForm
         For m As Integer = 1 To rounded
             Dim MyPanel As New Panel
             MyPanel.Name = "Panel" & Convert.ToString(m)
-            MyPanel.Left = secondleftset
-            MyPanel.Top = firsttopset + (panelheight * (m - firstcount1))
+            MyPanel.Left = columnleft
+            MyPanel.Top = panelheight * (m - columnfirstpanel)
             MyPanel.Height = panelheight
             MyPanel.Width = panelwidth
             MyPanel.BackColor = Color.LightGray
@@ -843,16 +841,16 @@ Public Class MainForm
                 End If
             Next c
             If datacount = 30 Then
-                secondleftset = secondleftset + panelwidth
-                firstcount1 = 11
+                columnleft = columnleft + panelwidth
+                columnfirstpanel = 11
             End If
             If datacount = 60 Then
-                secondleftset = secondleftset + panelwidth
-                firstcount1 = 21
+                columnleft = columnleft + panelwidth
+                columnfirstpanel = 21
             End If
             If datacount = 90 Then
-                secondleftset = secondleftset + panelwidth
-                firstcount1 = 31
+                columnleft = columnleft + panelwidth
+                columnfirstpanel = 31
             End If
         Next m
     End Function
