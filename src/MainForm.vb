@@ -10,7 +10,7 @@ Public Class MainForm
 
     'Radiobutton's Dictionaries as Lists
     'ReadEditForm related codes
-    Dim firstButtons As Object = New List(Of Button)
+    Dim editButtons As New List(Of Button)
     ''' <summary>
     ''' Set just before ReadEditForm is shown, to "function " plus the clicked button's text, so it
     ''' only holds the value for that dialog.
@@ -714,7 +714,7 @@ Public Class MainForm
                     'add the object to the parent form 
                     MyPanel.Controls.Add(MyRadioButton)
                     MyPanel.Controls.Add(MyEditButton)
-                    firstButtons.Add(MyEditButton)
+                    editButtons.Add(MyEditButton)
                     Radiobuttons.Add(MyRadioButton)
                 ElseIf c = 3 Then
                     'None radiobutton at the end of the Panel
@@ -751,9 +751,9 @@ Public Class MainForm
     ''' Wires every edit button to the same handler. It must run after all tabs are built; buttons
     ''' added later get no handler.
     ''' </summary>
-    Function firstbuttonpage()
+    Function AddEditButtonHandlers()
         'Combine all the buttons event handlers on a single form
-        For Each M As Button In firstButtons
+        For Each M As Button In editButtons
             AddHandler M.Click, AddressOf ReadFunctionScript
 
         Next
@@ -825,7 +825,7 @@ Public Class MainForm
                     'add the object to the parent form 
                     MyPanel.Controls.Add(MyRadioButton)
                     MyPanel.Controls.Add(MyEditButton)
-                    firstButtons.Add(MyEditButton)
+                    editButtons.Add(MyEditButton)
                     Radiobuttons.Add(MyRadioButton)
                 ElseIf c = 4 Then
                     'None radiobutton at the end of the Panel
@@ -1215,7 +1215,7 @@ Public Class MainForm
         Panels3RadioButtons(10, otherdata, otherRadiobuttons)
         othertoolopen()
         ' Runs only after all tabs are built, so every edit button gets its handler.
-        firstbuttonpage()
+        AddEditButtonHandlers()
     End Sub
 
     Private Sub OpenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenToolStripMenuItem.Click
