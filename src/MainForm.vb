@@ -106,8 +106,6 @@ Public Class MainForm
     Dim contextthirdstring As String = ""
     Dim otherthirdstring As String = ""
 
-    Dim functionstring As String = ""
-
     'Privacy & Telemetry
     Dim privacyteldata As New List(Of String)
     ''' <summary>
@@ -212,8 +210,6 @@ Public Class MainForm
 
     'function to open data file
     Function OpenDataFile()
-        ' This local shadows the field of the same name.
-        Dim DataFileName As String = ".\data.txt"
         If CheckFileExists(DataFileName) Then
             ' Open the file to read from.
             Dim sr As StreamReader = New StreamReader(DataFileName)
@@ -264,7 +260,6 @@ Public Class MainForm
 
     'function to open tooltip file
     Function OpenToolTipFile()
-        Dim ToolTipFileName As String = ".\tooltip.txt"
         If CheckFileExists(ToolTipFileName) Then
             ' Open the file to read from.
             Dim sr As StreamReader = New StreamReader(ToolTipFileName)
@@ -933,7 +928,6 @@ Public Class MainForm
 
     'function to output the text of the RadioButtons to Output
     Function OutputAllRadiobuttons()
-        Dim OpenQuoteMark As String = vbDoubleQuote
         Dim finalstring As String = ""
         finalstring += "Clear-Host"
         finalstring += vbCrLf
