@@ -5,7 +5,7 @@ Public Class ReadEditForm
     ''' <summary>
     ''' Read when the form is constructed, so MainForm.functionNameReadEdit must be set first.
     ''' </summary>
-    Dim firstString As String = MainForm.functionNameReadEdit
+    Dim functionName As String = MainForm.functionNameReadEdit
     Dim functionholder As String = ""
     Dim topSophia As String = ""
     Dim bottomSophia As String = ""
@@ -29,21 +29,20 @@ Public Class ReadEditForm
             Dim completestring As String = reader.ReadToEnd()
             reader.Close()
 
-            Dim functionstart As Integer = substractreturn(completestring, (firstString))
-            If completestring.IndexOf(firstString) = -1 Then
-                MsgBox(firstString & " does not exist in " & filepath & "!")
+            If completestring.IndexOf(functionName) = -1 Then
+                MsgBox(functionName & " does not exist in " & filepath & "!")
                 Return ""
             End If
-            Dim nextfunction As Integer = completestring.IndexOf("function", completestring.IndexOf(firstString) + 1)
+            Dim nextfunction As Integer = completestring.IndexOf("function", completestring.IndexOf(functionName) + 1)
             If nextfunction = -1 Then nextfunction = completestring.Length - 1
 
-            ' Requires firstString to follow a "<#"; everything before that marker is kept
+            ' Requires functionName to follow a "<#"; everything before that marker is kept
             ' untouched.
-            topSophia = completestring.Substring(0, completestring.LastIndexOf("<#", completestring.IndexOf(firstString)))
+            topSophia = completestring.Substring(0, completestring.LastIndexOf("<#", completestring.IndexOf(functionName)))
             ' The function text runs from the "<#" help block before the name to the last "}"
             ' before the next "function", or the file's last "}" for the last function. Length
             ' end-start+1 keeps that brace, e.g. start 100, brace 250 gives 151 characters.
-            functionholder = completestring.Substring((completestring.LastIndexOf("<#", completestring.IndexOf(firstString))), completestring.LastIndexOf("}", nextfunction) - (completestring.LastIndexOf("<#", completestring.IndexOf(firstString)) - 1))
+            functionholder = completestring.Substring(completestring.LastIndexOf("<#", completestring.IndexOf(functionName)), completestring.LastIndexOf("}", nextfunction) - (completestring.LastIndexOf("<#", completestring.IndexOf(functionName)) - 1))
             bottomSophia = completestring.Substring(completestring.LastIndexOf("}", nextfunction))
             ' The brace is already the last character of functionholder, so dropping it keeps top
             ' + function + bottom equal to the file.
@@ -59,10 +58,6 @@ Public Class ReadEditForm
 
         strDir = Dir(strFileName)
         If strDir = "" Then CheckFileExists = False Else CheckFileExists = True
-    End Function
-
-    Public Function substractreturn(stringholder As String, findstring As String)
-        Return (stringholder.IndexOf(findstring) + findstring.Length)
     End Function
 
     Private Sub btnRead_Click(sender As Object, e As EventArgs) Handles btnRead.Click
