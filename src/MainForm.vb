@@ -864,16 +864,13 @@ Public Class MainForm
     'function to select opposite radiobutton to current one 
     Function SelectOppositeRb(ByVal Radiobuttons As List(Of RadioButton))
         Dim radiobuttonsFinal As New List(Of String)
-        Dim stringholder As String = ""
         For Each rd In Radiobuttons
             For m As Integer = 1 To Radiobuttons.Count
-                If rd.Checked And rd.Name = "RadioButton" & Convert.ToString(m) & Convert.ToString(1) Then
-                    stringholder = "RadioButton" & Convert.ToString(m) & Convert.ToString(2)
-                    radiobuttonsFinal.Add(stringholder)
+                If rd.Checked And rd.Name = "RadioButton" & Convert.ToString(m) & "1" Then
+                    radiobuttonsFinal.Add("RadioButton" & Convert.ToString(m) & "2")
                 End If
-                If rd.Checked And rd.Name = "RadioButton" & Convert.ToString(m) & Convert.ToString(2) Then
-                    stringholder = "RadioButton" & Convert.ToString(m) & Convert.ToString(1)
-                    radiobuttonsFinal.Add(stringholder)
+                If rd.Checked And rd.Name = "RadioButton" & Convert.ToString(m) & "2" Then
+                    radiobuttonsFinal.Add("RadioButton" & Convert.ToString(m) & "1")
                 End If
             Next
         Next
