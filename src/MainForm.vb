@@ -480,7 +480,7 @@ Public Class MainForm
     Function listtodictionary(ByRef lst As List(Of String))
         Dim d As New Dictionary(Of String, String)
         For i = 0 To (lst.Count - 2) Step 2
-            d.Add((lst(i)), (lst(i + 1)))
+            d.Add(lst(i), lst(i + 1))
         Next
         Return d
     End Function
