@@ -1395,7 +1395,7 @@ Public Class MainForm
         Dim outputText = txtOutput.Text
         ' Refuses empty text and text holding the privacy marker, which is the selection-file
         ' format.
-        If outputText <> "" And outputText.IndexOf("<#privacy&telemetry#>") = -1 Then
+        If outputText <> "" And outputText.IndexOf(privacytelfindstring) = -1 Then
             ' Always written to the executable's folder, overwriting any earlier Sophia.ps1.
             Dim sw As StreamWriter = New StreamWriter(Application.StartupPath & "\Sophia.ps1")
             sw.Write(txtOutput.Text)
